@@ -305,8 +305,11 @@ Public Class ucPI
         ' The setter matches values with IndexOf against these items, so the lists must be filled
         ' before data is applied.
         LoadAvailableLists()
-        'reset the data to cause the combobox to be selected properly
-        Me.WebData = Me.WebData
+        'apply the data last set again, so the comboboxes now select its values; the
+        'controls' own state lost them while the lists were empty
+        Dim LastValue As String = _LastValue
+        _LastValue = Nothing
+        Me.WebData = LastValue
 
     End Sub
 
