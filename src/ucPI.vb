@@ -125,6 +125,9 @@ Public Class ucPI
         ' While the setter is applying data, changes are not reported.
         If _UpdatingWebData Then Exit Sub
 
+        ' The edited data is now the last value, so the host setting its earlier value again
+        ' applies it, while the same data handed back from WebDataChanged is skipped.
+        _LastValue = Me.WebData
         RaiseEvent WebDataChanged(Me, EventArgs.Empty)
     End Sub
 
@@ -271,6 +274,7 @@ Public Class ucPI
                 e.SettingValue = Settings.SerializeToXML
                 e.SettingAction = J2BasePI.PluginSettingsEventArgs.enumSettingAction.SetValue
                 RaiseSettingAction(e)
+                Me._Settings = Settings
             End If
         End If
 

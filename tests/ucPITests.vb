@@ -79,9 +79,11 @@ Public Class ucPITests
         Show()
         Plugin.WebData = Full
         Assert.Equal(XElement.Parse(Full).ToString, Plugin.WebData)
-        Plugin.txtWebName.Text = "edited"
+        Plugin.txtWebName.Text = "edited "
+        Plugin.WebData = Plugin.WebData
+        Assert.Equal("edited ", Plugin.txtWebName.Text)
         Plugin.WebData = Full
-        Assert.Equal("edited", Plugin.txtWebName.Text)
+        Assert.Equal("n1", Plugin.txtWebName.Text)
     End Sub
 
     <Fact>
