@@ -368,7 +368,7 @@ Public Class ucPI
     ''' <summary>
     ''' The button is told apart by its Name. Any other sender throws.
     ''' </summary>
-    Private Sub btnGenderClear_Click(sender As Object, e As EventArgs) Handles btnGenderClear.Click, btnColourClear.Click,
+    Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnGenderClear.Click, btnColourClear.Click,
         btnBrandClear.Click, btnNameClear.Click, btnGroupClear.Click
 
         'determine which button was clicked...
